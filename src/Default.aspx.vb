@@ -7,6 +7,10 @@ Public Class _Default
         AddHandler Me.Load, AddressOf Page_Load
     End Sub
 
+    Private Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Not IsPostBack Then Button1_Click(sender, e)
+    End Sub
+
     Public Function GenerateDummyDataSource() As System.Data.DataTable
         Dim objectDataSource As New DataTable()
         ' Create columns
@@ -33,8 +37,9 @@ Public Class _Default
 
 
     Protected Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-
-
+        Dim report As New Report1()
+        report.DataSource = GenerateDummyDataSource()
+        ReportViewer1.Report = report
     End Sub
 
 

@@ -15,14 +15,15 @@ Public Class Site
         Dim root As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../.."))
         start = Process.Start(New ProcessStartInfo("bash", "start") With {.WorkingDirectory = root})
         Dim deadline As Date = Date.Now.AddMinutes(2)
-        Do
+        Do Until Date.Now > deadline
             Try
                 If Client.GetAsync("Default.aspx").Result.IsSuccessStatusCode Then Return
             Catch ex As AggregateException
-                If Date.Now > deadline Then Throw
             End Try
             Threading.Thread.Sleep(1000)
         Loop
+        Dispose()
+        Throw New TimeoutException("Default.aspx did not answer")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
